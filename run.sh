@@ -4,6 +4,11 @@
 # ./run.sh vb     builds and starts the Visual Basic program
 set -euo pipefail
 cd "$(dirname "$0")"
+# The SQL Server stand-in serves the exception buttons and their tests while the command runs.
+dotnet build stubs/SqlServer
+dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll &
+stub=$!
+trap 'kill $stub' EXIT
 case "${1:-}" in
   test)
     dotnet test 001_DisplayingMessagesCS/tests

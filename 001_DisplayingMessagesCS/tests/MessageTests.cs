@@ -1,3 +1,5 @@
+using System;
+using System.Data.SqlClient;
 using Xunit;
 
 public class MessageTests
@@ -42,5 +44,38 @@ public class MessageTests
 	{
 		Message msg = NewMessage();
 		Assert.Equal(msg.DefaultMessage, msg.GetMessage("frmMain", "NoSuchMessage"));
+	}
+
+	// What both exception buttons do, with the SQL Server stand-in running.
+	private static Exception DeleteOrder10253(string connectString)
+	{
+		try
+		{
+			SqlCommand oCmd = new SqlCommand("DELETE FROM Orders WHERE OrderID = 10253");
+			oCmd.Connection = new SqlConnection(connectString);
+			oCmd.Connection.Open();
+			oCmd.ExecuteNonQuery();
+		}
+		catch (Exception err)
+		{
+			return err;
+		}
+		return null;
+	}
+
+	[Fact]
+	public void ExceptionButtonsShowReferentialIntegrityMessages()
+	{
+		Exception err = DeleteOrder10253("Server=Localhost;Database=Northwind;uid=sa;pwd=<password>");
+		Assert.Equal("The order cannot be deleted: other records refer to it.", NewMessage().GetMessage(err));
+		Assert.Equal("frmMain: the order cannot be deleted while it has order details.", NewMessage().GetMessage(err, "frmMain"));
+	}
+
+	[Fact]
+	public void ExceptionButtonsShowLoginFailureMessagesForAnotherDatabase()
+	{
+		Exception err = DeleteOrder10253("Server=Localhost;Database=Southwind;uid=sa;pwd=<password>");
+		Assert.Equal("The Northwind database cannot be opened.", NewMessage().GetMessage(err));
+		Assert.Equal("frmMain: the database in the connect string cannot be opened.", NewMessage().GetMessage(err, "frmMain"));
 	}
 }

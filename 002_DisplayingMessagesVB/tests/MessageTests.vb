@@ -1,3 +1,4 @@
+Imports System.Data.SqlClient
 Imports Xunit
 
 Public Class MessageTests
@@ -40,6 +41,33 @@ Public Class MessageTests
   Public Sub NoMatchingEntryGivesDefaultMessage()
     Dim oMessage As Message = NewMessage()
     Assert.Equal(oMessage.DefaultMessage, oMessage.GetMessage("frmMain", "NoSuchMessage"))
+  End Sub
+
+  ' What both exception buttons do, with the SQL Server stand-in running.
+  Private Shared Function DeleteOrder10253(ByVal connectString As String) As Exception
+    Try
+      Dim cmd As New SqlCommand("DELETE FROM Orders WHERE OrderID = 10253")
+      cmd.Connection = New SqlConnection(connectString)
+      cmd.Connection.Open()
+      cmd.ExecuteNonQuery()
+    Catch ex As Exception
+      Return ex
+    End Try
+    Return Nothing
+  End Function
+
+  <Fact>
+  Public Sub ExceptionButtonsShowReferentialIntegrityMessages()
+    Dim ex As Exception = DeleteOrder10253("Server=Localhost;Database=Northwind;uid=sa;pwd=<password>")
+    Assert.Equal("VB: The order cannot be deleted: other records refer to it.", NewMessage().GetMessage(ex))
+    Assert.Equal("VB: frmMain: the order cannot be deleted while it has order details.", NewMessage().GetMessage(ex, "frmMain"))
+  End Sub
+
+  <Fact>
+  Public Sub ExceptionButtonsShowLoginFailureMessagesForAnotherDatabase()
+    Dim ex As Exception = DeleteOrder10253("Server=Localhost;Database=Southwind;uid=sa;pwd=<password>")
+    Assert.Equal("VB: The Northwind database cannot be opened.", NewMessage().GetMessage(ex))
+    Assert.Equal("VB: frmMain: the database in the connect string cannot be opened.", NewMessage().GetMessage(ex, "frmMain"))
   End Sub
 
 End Class
