@@ -43,7 +43,7 @@ async Task Serve(TcpClient client)
             {
                 // VERSION and ENCRYPTION options; 0x02: encryption not supported.
                 PreLogin => [0x00, 0, 11, 0, 6, 0x01, 0, 17, 0, 1, 0xFF, 16, 0, 0, 0, 0, 0, 0x02],
-                Login7 => LoginReply(LoginString(data, 68)),
+                Login7 => LoginReply(LoginString(data, 68)), // 68: where the database name is given
                 SqlBatch => Execute(BatchText(data)),
                 _ => Failure(50000, $"The SQL Server stand-in does not take TDS messages of type {type}."),
             };
