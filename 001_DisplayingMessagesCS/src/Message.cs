@@ -206,12 +206,12 @@ public class Message
 		switch (mLastException.GetType().ToString())
 		{
 			case "System.Data.SqlClient.SqlException":
-				// Each SQL error number is tried in turn. The inner GetMessage never returns an
-				// empty string, so the loop always stops after the first error.
+				// Each SQL error number is tried in turn until one has a stored message; the inner
+				// GetMessage gives the default text for one that has none.
 				foreach (System.Data.SqlClient.SqlError err in ((System.Data.SqlClient.SqlException)mLastException).Errors)
 				{
 					mstrTheMessage = GetMessage(mstrClassName, "SqlException", err.Number, int.MinValue);
-					if (mstrTheMessage != string.Empty) break;
+					if (mstrTheMessage != mstrDefaultMessage) break;
 				}
 				break;
 			default:

@@ -1,4 +1,5 @@
 using System;
+using System.IO;
 using System.Data.SqlClient;
 using Xunit;
 
@@ -69,6 +70,11 @@ public class MessageTests
 		Exception err = DeleteOrder10253("Server=Localhost;Database=Northwind;uid=sa;pwd=<password>");
 		Assert.Equal("The order cannot be deleted: other records refer to it.", NewMessage().GetMessage(err));
 		Assert.Equal("frmMain: the order cannot be deleted while it has order details.", NewMessage().GetMessage(err, "frmMain"));
+		// SQL Server follows error 547 with 3621; a catalogue with only 3621 must still be used.
+		string laterOnly = Path.GetTempFileName();
+		File.WriteAllText(laterOnly, "<Messages><Message><ClassName/><MessageName>SqlException</MessageName><MessageNumber>3621</MessageNumber><MessageText>Terminated.</MessageText></Message></Messages>");
+		Assert.Equal("Terminated.", new Message(laterOnly).GetMessage(err));
+		File.Delete(laterOnly);
 	}
 
 	[Fact]

@@ -235,7 +235,7 @@ End Enum
 
                 ' initially assume a sqlexception that requires the message number lookup.
                 mstrMessage = GetMessage(mstrClassName, "SqlException", myError.Number, Integer.MinValue)
-                If mstrMessage <> String.Empty Then Exit For
+                If mstrMessage <> mstrDefaultMessage Then Exit For
 
             Next
         Else

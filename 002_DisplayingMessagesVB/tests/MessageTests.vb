@@ -1,4 +1,5 @@
 Imports System.Data.SqlClient
+Imports System.IO
 Imports Xunit
 
 Public Class MessageTests
@@ -61,6 +62,11 @@ Public Class MessageTests
     Dim ex As Exception = DeleteOrder10253("Server=Localhost;Database=Northwind;uid=sa;pwd=<password>")
     Assert.Equal("VB: The order cannot be deleted: other records refer to it.", NewMessage().GetMessage(ex))
     Assert.Equal("VB: frmMain: the order cannot be deleted while it has order details.", NewMessage().GetMessage(ex, "frmMain"))
+    ' SQL Server follows error 547 with 3621; a catalogue with only 3621 must still be used.
+    Dim laterOnly As String = Path.GetTempFileName()
+    File.WriteAllText(laterOnly, "<Messages><Message><ClassName/><MessageName>SqlException</MessageName><MessageNumber>3621</MessageNumber><Message>Terminated.</Message></Message></Messages>")
+    Assert.Equal("Terminated.", New Message(laterOnly).GetMessage(ex))
+    File.Delete(laterOnly)
   End Sub
 
   <Fact>

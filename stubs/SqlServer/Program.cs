@@ -77,7 +77,9 @@ byte[] Execute(string sql)
         catch (SqliteException e) when (e.SqliteExtendedErrorCode == 787) // SQLITE_CONSTRAINT_FOREIGNKEY
         {
             string verb = sql.Trim().Split(' ')[0].ToUpperInvariant();
-            return Failure(547, $"The {verb} statement conflicted with the REFERENCE constraint. The conflict occurred in database \"Northwind\".");
+            // As SQL Server does, an INFO token 3621 of class 0 follows the error.
+            return Failure(547, $"The {verb} statement conflicted with the REFERENCE constraint. The conflict occurred in database \"Northwind\".",
+                Token(0xAB, 3621, 0, "The statement has been terminated."));
         }
         catch (SqliteException e)
         {
@@ -86,11 +88,15 @@ byte[] Execute(string sql)
     }
 }
 
-// An ERROR token of class 16, state 1, with no server or procedure name, at line 1; then DONE with its error bit.
-static byte[] Failure(int number, string message)
+// An ERROR token of class 16, then any further tokens, then DONE with its error bit.
+static byte[] Failure(int number, string message, params byte[] more) =>
+    [.. Token(0xAA, number, 16, message), .. more, .. Done(DoneError, 0)];
+
+// An ERROR (0xAA) or INFO (0xAB) token: state 1, no server or procedure name, line 1.
+static byte[] Token(byte token, int number, byte @class, string message)
 {
-    byte[] error = [.. BitConverter.GetBytes(number), 1, 16, .. BitConverter.GetBytes((ushort)message.Length), .. Encoding.Unicode.GetBytes(message), 0, 0, .. BitConverter.GetBytes(1)];
-    return [0xAA, .. BitConverter.GetBytes((ushort)error.Length), .. error, .. Done(DoneError, 0)];
+    byte[] body = [.. BitConverter.GetBytes(number), 1, @class, .. BitConverter.GetBytes((ushort)message.Length), .. Encoding.Unicode.GetBytes(message), 0, 0, .. BitConverter.GetBytes(1)];
+    return [token, .. BitConverter.GetBytes((ushort)body.Length), .. body];
 }
 
 static byte[] Done(ushort status, long rows) =>
