@@ -154,6 +154,7 @@ End Enum
         mintMessageID = MessageID
 
         ' If a storage location is given, then retrieve the message from the XML storage.
+        mstrMessage = String.Empty
         If mstrStorage.Trim <> String.Empty Then mstrMessage = GetMessageFromStorage()
 
         ' if retrieving from storage returned no result then set an unadvertised message.
