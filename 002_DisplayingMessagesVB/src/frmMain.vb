@@ -82,6 +82,8 @@ Public Class frmMain
     Catch ex As Exception
       Dim oMessage As New Message(AppConfig.MessagesXmlFile)
       MessageBox.Show(oMessage.GetMessage(ex))
+    Finally
+      If cmd IsNot Nothing AndAlso cmd.Connection IsNot Nothing Then cmd.Connection.Close()
     End Try
   End Sub
 
@@ -103,6 +105,8 @@ Public Class frmMain
       ' Me.Name is "frmMain" as set in the designer, so this passes the same form name the first
       ' test uses.
       MessageBox.Show(oMessage.GetMessage(ex, Me.Name))
+    Finally
+      If cmd IsNot Nothing AndAlso cmd.Connection IsNot Nothing Then cmd.Connection.Close()
     End Try
   End Sub
 

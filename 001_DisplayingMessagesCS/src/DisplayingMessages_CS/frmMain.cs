@@ -115,6 +115,10 @@ namespace DisplayingMessages_CS
                 Message msg = new Message(AppConfig.MessagesXmlFile);
                 MessageBox.Show(msg.GetMessage(err));
             }
+            finally
+            {
+                if (oCmd != null && oCmd.Connection != null) oCmd.Connection.Close();
+            }
         }
 
         private void btnExceptionClassName_Click(object sender, EventArgs e)
@@ -141,6 +145,10 @@ namespace DisplayingMessages_CS
                 // this.Name is the designer-set "frmMain", the same class string the message
                 // buttons pass literally; renaming the form changes it.
                 MessageBox.Show(msg.GetMessage(err,this.Name));
+            }
+            finally
+            {
+                if (oCmd != null && oCmd.Connection != null) oCmd.Connection.Close();
             }
         }
     }
